@@ -172,9 +172,9 @@ Public Class Form1
             Dim writer As StreamWriter = New StreamWriter(".\Format.cfg")
             For x As Integer = 0 To lst.Items.Count - 1
                 If x = lst.Items.Count - 1 Then
-                    str += lst.Items.Item(x) + "~" + lstf.Items.Item(x) + "|" + xcordd.Text + "|" + ycordd.Text + "|" + zcordd.Text
+                    str += lst.Items.Item(x) + "~" + lstf.Items.Item(x)
                 Else
-                    str += lst.Items.Item(x) + "~" + lstf.Items.Item(x) + "|" + xcordd.Text + "|" + ycordd.Text + "|" + zcordd.Text & ControlChars.Lf
+                    str += lst.Items.Item(x) + "~" + lstf.Items.Item(x) & ControlChars.Lf
                 End If
             Next
             writer.WriteLine(str)
