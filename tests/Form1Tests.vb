@@ -60,8 +60,8 @@ Public Class Form1Tests
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
     End Sub
 
-    Private Function Boxes() As String
-        Return String.Join(",", {"namef", "fomatt", "xcordd", "ycordd", "zcordd"}.Select(Function(name) Find(Of TextBox)(name).Text))
+    Private Function Boxes(ByVal ParamArray names() As String) As String
+        Return String.Join(",", names.Select(Function(name) Find(Of TextBox)(name).Text))
     End Function
 
     Private Shared Sub Pump(ByVal milliseconds As Integer)
@@ -103,10 +103,10 @@ Public Class Form1Tests
     Public Sub PickingAnEntryInEitherListFillsTheBoxesAndSelectsTheSameRow()
         Start("Teleport~tp #xcord# #ycord# #zcord#|0|0|1", "Plain~#xcord# #ycord# #zcord#|1|2|3")
         ClickRow("lstf", 1)
-        Assert.Equal("Plain,#xcord# #ycord# #zcord#,1,2,3", Boxes())
+        Assert.Equal("Plain,#xcord# #ycord# #zcord#,1,2,3", Boxes("namef", "fomatt", "xcordd", "ycordd", "zcordd"))
         Assert.Equal(1, Find(Of ListBox)("lst").SelectedIndex)
         ClickRow("lst", 0)
-        Assert.Equal("Teleport,tp #xcord# #ycord# #zcord#,0,0,1", Boxes())
+        Assert.Equal("Teleport,tp #xcord# #ycord# #zcord#,0,0,1", Boxes("namef", "fomatt", "xcordd", "ycordd", "zcordd"))
         Assert.Equal(0, Find(Of ListBox)("lstf").SelectedIndex)
     End Sub
 
@@ -197,7 +197,7 @@ Public Class Form1Tests
                 game.WaitForExit()
             End Try
         End Using
-        Assert.Equal("100.5,-20.25,13", String.Join(",", {"xcordpos", "ycordpos", "zcordpos"}.Select(Function(name) Find(Of TextBox)(name).Text)))
+        Assert.Equal("100.5,-20.25,13", Boxes("xcordpos", "ycordpos", "zcordpos"))
         Assert.StartsWith("tp 100.5 -20.25 14" & Environment.NewLine, Find(Of TextBox)("maint").Text)
         Assert.Empty(dialogs)
     End Sub
