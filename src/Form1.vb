@@ -12,7 +12,8 @@ Public Class Form1
 
     ''' <summary>
     ''' Reads Format.cfg from the working directory, one entry per line as name~template|x|y|z. The
-    ''' name goes to lst and the rest to lstf, so the two lists correspond by index.
+    ''' name goes to lst and the rest to lstf, so the two lists correspond by index. A line without
+    ''' "~", such as a blank one, is skipped.
     ''' </summary>
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
@@ -20,8 +21,10 @@ Public Class Form1
             While reader.Peek <> -1
                 Dim text As String = reader.ReadLine
                 Dim splitstring() As String = text.Split("~")
-                lst.Items.Add(splitstring(0))
-                lstf.Items.Add(splitstring(1))
+                If splitstring.Length > 1 Then
+                    lst.Items.Add(splitstring(0))
+                    lstf.Items.Add(splitstring(1))
+                End If
             End While
             reader.Close()
         Catch
@@ -110,7 +113,7 @@ Public Class Form1
             ycordd.Text = fsplitstring(2)
             zcordd.Text = fsplitstring(3)
             Dim i As Integer
-            i = lstf.Items.IndexOf(lstf.SelectedItem)
+            i = lstf.SelectedIndex
             namef.Text = lst.Items.Item(i)
             lst.SelectedIndex = lstf.SelectedIndex
         Catch ex As Exception
@@ -127,7 +130,7 @@ Public Class Form1
             Dim fsplitstring() As String
             namef.Text = lst.SelectedItem
             Dim i As Integer
-            i = lst.Items.IndexOf(lst.SelectedItem)
+            i = lst.SelectedIndex
 
             fstring = lstf.Items.Item(i)
             fsplitstring = fstring.Split("|")
@@ -155,21 +158,20 @@ Public Class Form1
     ''' the same index.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        lst.Items.Remove(lst.SelectedItem)
-        lstf.Items.Remove(lstf.SelectedItem)
+        If lst.SelectedIndex <> -1 Then lst.Items.RemoveAt(lst.SelectedIndex)
+        If lstf.SelectedIndex <> -1 Then lstf.Items.RemoveAt(lstf.SelectedIndex)
         namef.Text = ""
         fomatt.Text = ""
     End Sub
 
     ''' <summary>
     ''' Rewrites Format.cfg from the lists, separating entries with Lf and leaving none after the
-    ''' last. WriteLine then ends the file with one line break. Any failure shows the not-found
-    ''' message.
+    ''' last. WriteLine then ends the file with one line break. The file is opened only once the
+    ''' text is built, so a failure leaves it as it was and shows the could-not-save message.
     ''' </summary>
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim str As String = ""
         Try
-            Dim writer As StreamWriter = New StreamWriter(".\Format.cfg")
             For x As Integer = 0 To lst.Items.Count - 1
                 If x = lst.Items.Count - 1 Then
                     str += lst.Items.Item(x) + "~" + lstf.Items.Item(x)
@@ -177,11 +179,12 @@ Public Class Form1
                     str += lst.Items.Item(x) + "~" + lstf.Items.Item(x) & ControlChars.Lf
                 End If
             Next
+            Dim writer As StreamWriter = New StreamWriter(".\Format.cfg")
             writer.WriteLine(str)
             writer.Flush()
             writer.Close()
         Catch
-            If MsgBox("''Format.cfg'' not found.") = MsgBoxResult.Ok Then
+            If MsgBox("''Format.cfg'' could not be saved.") = MsgBoxResult.Ok Then
             End If
         End Try
     End Sub
@@ -230,10 +233,10 @@ Public Class Form1
 
     ''' <summary>
     ''' Always prompts and stores the chosen path in fName, so later Save clicks write to that file
-    ''' without asking.
+    ''' without asking. A cancelled dialog writes nothing and keeps fName.
     ''' </summary>
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Save.ShowDialog()
+        If Save.ShowDialog() <> DialogResult.OK Then Return
         fName = Save.FileName
 
         If Save.FileName <> Nothing Then

@@ -84,7 +84,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub StartFillsBothListsFromFormatCfg()
-        Start("Teleport~tp #xcord# #ycord# #zcord#|0|0|1", "Plain~#xcord# #ycord# #zcord#|1|2|3")
+        Start("Teleport~tp #xcord# #ycord# #zcord#|0|0|1", "", "no separator", "Plain~#xcord# #ycord# #zcord#|1|2|3")
         Assert.Equal("Cords Compass", form.Text)
         Assert.Equal({"Teleport", "Plain"}, Items("lst"))
         Assert.Equal({"tp #xcord# #ycord# #zcord#|0|0|1", "#xcord# #ycord# #zcord#|1|2|3"}, Items("lstf"))
@@ -140,6 +140,12 @@ Public Class Form1Tests
         Start()
         Assert.Equal({"Teleport", "Plain"}, Items("lst"))
         Assert.Equal({"tp #xcord# #ycord# #zcord#|0|0|1", "#xcord# #ycord# #zcord#|1|2|3"}, Items("lstf"))
+        ' A row picked in the formats alone, as the arrow keys do, leaves the lists unequal after Del.
+        Find(Of ListBox)("lstf").SelectedIndex = 0
+        Click("Button3")
+        Click("Button5")
+        Assert.Equal({"MessageBoxForm: WindowsApplication1: ''Format.cfg'' could not be saved."}, dialogs)
+        Assert.Equal({"Teleport~tp #xcord# #ycord# #zcord#|0|0|1", "Plain~#xcord# #ycord# #zcord#|1|2|3"}, File.ReadAllLines("Format.cfg"))
     End Sub
 
     <Fact>
