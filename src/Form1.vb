@@ -40,34 +40,34 @@ Public Class Form1
         Dim keyState As Short = ProcessMemoryReaderApi.GetAsyncKeyState(Keys.F8)
         If keyState <> 0 Then
             Dim usedProc As Process
-            Dim targey As Process = Nothing
-            Dim cptr As Integer = 0
-            Dim sequence() As Process = Process.GetProcessesByName("gta_sa")
+            Dim target As Process = Nothing
+            Dim count As Integer = 0
+            Dim processes() As Process = Process.GetProcessesByName("gta_sa")
             ' Counts the matching processes and keeps the last one. Only a single match is read;
             ' two or more matches do nothing and show no message.
-            For Each usedProc In sequence
-                cptr = cptr + 1
-                targey = usedProc
+            For Each usedProc In processes
+                count = count + 1
+                target = usedProc
             Next
-            If cptr = 0 Then
+            If count = 0 Then
                 MessageBox.Show("San Andreas Is Not Running.", "Error!")
-            ElseIf cptr = 1 Then
+            ElseIf count = 1 Then
                 Dim pmr As New ProcessMemoryReader
-                pmr.ReadProcess = targey
+                pmr.ReadProcess = target
                 pmr.OpenProcess()
-                Dim findIt As Integer
+                Dim bytesRead As Integer
                 ' Reads a pointer at a fixed address and follows it at +&H14 to a second pointer.
                 ' The three position floats lie 4 bytes apart from there, at +&H30, +&H34 and
                 ' +&H38.
-                Dim xcord As Long = pmr.GetLong(&HB6F5F0, 8, findIt)
-                Dim entityadd As Long = pmr.GetLong(xcord + &H14, 4, findIt)
-                xcordpos.Text = Convert.ToString(pmr.GetSingle(entityadd + &H30, 8, findIt))
-                ycordpos.Text = Convert.ToString(pmr.GetSingle(entityadd + &H34, 8, findIt))
-                zcordpos.Text = Convert.ToString(pmr.GetSingle(entityadd + &H38, 8, findIt))
+                Dim pointer As Long = pmr.GetLong(&HB6F5F0, 8, bytesRead)
+                Dim entityadd As Long = pmr.GetLong(pointer + &H14, 4, bytesRead)
+                xcordpos.Text = Convert.ToString(pmr.GetSingle(entityadd + &H30, 8, bytesRead))
+                ycordpos.Text = Convert.ToString(pmr.GetSingle(entityadd + &H34, 8, bytesRead))
+                zcordpos.Text = Convert.ToString(pmr.GetSingle(entityadd + &H38, 8, bytesRead))
                 pmr.CloseHandle()
-                ' Called only after all three position boxes are refreshed, because implemnt
-                ' builds its line from their text.
-                implemnt()
+                ' Called only after all three position boxes are refreshed, because
+                ' AppendFormattedLine builds its line from their text.
+                AppendFormattedLine()
             End If
         End If
     End Sub
@@ -77,7 +77,7 @@ Public Class Form1
     ''' non-numeric offset gives 0. Every occurrence of each placeholder is replaced, then the
     ''' result is trimmed and ended with a newline.
     ''' </summary>
-    Private Sub implemnt()
+    Private Sub AppendFormattedLine()
         Dim formater As String
         formater = fomatt.Text
         formater = formater.Replace("#xcord#", xcordpos.Text + Val(xcordd.Text))
@@ -195,7 +195,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Only letters are blocked, so digits, signs, points and pasted text still get through. Val in
-    ''' implemnt then reads just the leading number.
+    ''' AppendFormattedLine then reads just the leading number.
     ''' </summary>
     Private Sub xcordd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles xcordd.KeyPress
         If Char.IsLetter(e.KeyChar) Then
