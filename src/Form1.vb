@@ -112,9 +112,7 @@ Public Class Form1
             xcordd.Text = fsplitstring(1)
             ycordd.Text = fsplitstring(2)
             zcordd.Text = fsplitstring(3)
-            Dim i As Integer
-            i = lstf.SelectedIndex
-            namef.Text = lst.Items.Item(i)
+            namef.Text = lst.Items.Item(lstf.SelectedIndex)
             lst.SelectedIndex = lstf.SelectedIndex
         Catch ex As Exception
 
@@ -129,10 +127,8 @@ Public Class Form1
             Dim fstring As String
             Dim fsplitstring() As String
             namef.Text = lst.SelectedItem
-            Dim i As Integer
-            i = lst.SelectedIndex
 
-            fstring = lstf.Items.Item(i)
+            fstring = lstf.Items.Item(lst.SelectedIndex)
             fsplitstring = fstring.Split("|")
             fomatt.Text = fsplitstring(0)
             xcordd.Text = fsplitstring(1)
