@@ -28,8 +28,7 @@ Public Class Form1
             End While
             reader.Close()
         Catch
-            If MsgBox("''Format.cfg'' not found.") = MsgBoxResult.Ok Then
-            End If
+            MsgBox("''Format.cfg'' not found.")
         End Try
     End Sub
     ''' <summary>
@@ -180,8 +179,7 @@ Public Class Form1
             writer.Flush()
             writer.Close()
         Catch
-            If MsgBox("''Format.cfg'' could not be saved.") = MsgBoxResult.Ok Then
-            End If
+            MsgBox("''Format.cfg'' could not be saved.")
         End Try
     End Sub
 
